@@ -31,16 +31,6 @@ Public Class Int15VBTests
     End Sub
 
     <Theory>
-    <InlineData("0 ax=7", "Geode LX800")>
-    <InlineData("0 ax=8", "Unknown")>
-    <InlineData("", "Error reading chipID")>
-    Public Sub ChipsetId(ByVal text As String, ByVal shown As String)
-        Using form = Start(text)
-            Assert.Equal(shown, form.Controls("ID").Text)
-        End Using
-    End Sub
-
-    <Theory>
     <InlineData("78EC cx=2D dx=154", "T°C Sensor = 45°C", "T°C CPU = 42°C")>
     <InlineData("78EC cx=2D dx=15C", "T°C Sensor = 45°C", "T°C CPU = 44°C")>
     <InlineData("78EC cx=80 dx=154", "T°C Sensor = N/A", "T°C CPU = N/A")>
@@ -52,21 +42,19 @@ Public Class Int15VBTests
         End Using
     End Sub
 
+    ' Chipset ID, serial number, production date and board info, each with its failed call.
     <Theory>
-    <InlineData("78E3 bx=5678 cx=1234 dx=ABCD", "Serial Number: 188.897.262.065.272")>
-    <InlineData("", "Error Reading Serial Number")>
-    Public Sub SerialNumber(ByVal text As String, ByVal shown As String)
+    <InlineData("0 ax=7", "ID", "Geode LX800")>
+    <InlineData("0 ax=8", "ID", "Unknown")>
+    <InlineData("", "ID", "Error reading chipID")>
+    <InlineData("78E3 bx=5678 cx=1234 dx=ABCD", "SerNum", "Serial Number: 188.897.262.065.272")>
+    <InlineData("", "SerNum", "Error Reading Serial Number")>
+    <InlineData("78E5 bx=7E6 cx=0C0F", "ProdDate", "Production Date: 15.12.2022")>
+    <InlineData("", "ProdDate", "Error reading production date")>
+    <InlineData("", "Info2", "Error reading Info2")>
+    Public Sub ShowsWhatTheBoardAnswers(ByVal text As String, ByVal label As String, ByVal shown As String)
         Using form = Start(text)
-            Assert.Equal(shown, form.Controls("SerNum").Text)
-        End Using
-    End Sub
-
-    <Theory>
-    <InlineData("78E5 bx=7E6 cx=0C0F", "Production Date: 15.12.2022")>
-    <InlineData("", "Error reading production date")>
-    Public Sub ProductionDate(ByVal text As String, ByVal shown As String)
-        Using form = Start(text)
-            Assert.Equal(shown, form.Controls("ProdDate").Text)
+            Assert.Equal(shown, form.Controls(label).Text)
         End Using
     End Sub
 
@@ -79,13 +67,6 @@ Public Class Int15VBTests
         Using form = Start(text)
             Assert.Equal("Board type   : " & values(0) & vbCrLf & "CPU type     : " & values(1) & vbCrLf &
                          "Board version: " & values(2) & vbCrLf & "BIOS version : " & values(3), form.Controls("Info2").Text)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub BoardInfo_Fails()
-        Using form = Start("")
-            Assert.Equal("Error reading Info2", form.Controls("Info2").Text)
         End Using
     End Sub
 
