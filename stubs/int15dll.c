@@ -21,9 +21,9 @@ static int find(const char *word, int n, const unsigned *keys, char *line, char 
 {
     FILE *f = board();
     int missing = 1;
+    size_t len = word ? strlen(word) : 0;
     while (f && missing && fgets(line, 256, f)) {
         char *p = line + strspn(line, " \t"), *end;
-        size_t len = word ? strlen(word) : 0;
         int i;
         line[strcspn(line, "#\r\n")] = 0;
         if (word && (strncmp(p, word, len) || !isspace((unsigned char)p[len])))

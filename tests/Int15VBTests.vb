@@ -1,18 +1,17 @@
 Public Class Int15VBTests
     Const Full = "0 ax=7;78EC cx=2D dx=154;78E3 bx=5678 cx=1234 dx=ABCD;78E5 bx=7E6 cx=0C0F;78E9 ax=4D bx=0102 cx=0203 di=0B;78EB"
 
-    Private Shared Function Start(ByVal text As String) As Form
+    Private Shared Function Start(ByVal text As String, Optional ByRef log As String = Nothing) As Form
         Board.Use(text)
         Dim form As New INT15VB.Form1()
-        form.Show()
+        log = Board.Log(AddressOf form.Show)
         Return form
     End Function
 
     <Fact>
     Public Sub Start_OpensDriverAndReadsBoard()
-        Dim form As Form = Nothing
-        Dim log = Board.Log(Sub() form = Start(Full))
-        Using form
+        Dim log As String = Nothing
+        Using form = Start(Full, log)
             Assert.Contains("Open_INT15DLL() = 0", log)
             Assert.Equal("Geode LX800", form.Controls("ID").Text)
             Assert.Equal("Production Date: 15.12.2022", form.Controls("ProdDate").Text)
@@ -21,9 +20,8 @@ Public Class Int15VBTests
 
     <Fact>
     Public Sub Start_WithoutBoard_ShowsCantOpenAndReadsNothing()
-        Dim form As Form = Nothing
-        Dim log = Board.Log(Sub() form = Start(Nothing))
-        Using form
+        Dim log As String = Nothing
+        Using form = Start(Nothing, log)
             Assert.Equal("Can't Open Int15", form.Controls("ID").Text)
             Assert.Equal("T°C Sensor", form.Controls("TSensor").Text)
             Assert.DoesNotContain("Int15(", log)
