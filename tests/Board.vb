@@ -5,7 +5,7 @@
 Module Board
     Private Declare Function dup Lib "libc" (ByVal fd As Integer) As Integer
     Private Declare Function dup2 Lib "libc" (ByVal oldfd As Integer, ByVal newfd As Integer) As Integer
-    Private ReadOnly Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "int15-test-board.txt")
+    Private ReadOnly Path As String = IO.Path.GetTempFileName()
 
     ' Nothing leaves the driver with no board file, so it can't be opened.
     Public Sub Use(ByVal text As String)
