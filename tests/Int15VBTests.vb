@@ -83,6 +83,9 @@ Public Class Int15VBTests
             Dim log = Board.Log(Sub() CType(form.Controls("WDReset"), Button).PerformClick())
             Assert.Contains("Int15(ax=78EB bx=0002) = 0", log)
             Assert.Equal("Watch DOG must reset in 2 sec.", form.Controls("ID").Text)
+            Board.Use(Full.Replace(";78EB", ""))
+            CType(form.Controls("WDReset"), Button).PerformClick()
+            Assert.Equal("Error setting Watch DOG", form.Controls("ID").Text)
         End Using
     End Sub
 

@@ -270,8 +270,11 @@ Public Class Form1
         ' The message below states 2 seconds, so keep that text in step with this value.
         Regs.bl = 2
         Regs.bh = 0
-        Int15(Regs)
-        ID.Text = "Watch DOG must reset in 2 sec."
+        If Int15(Regs) = 0 Then
+            ID.Text = "Watch DOG must reset in 2 sec."
+        Else
+            ID.Text = "Error setting Watch DOG"
+        End If
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
