@@ -69,7 +69,7 @@ Public Class Form1
     Private Sub Temperature_Click()
         Dim Regs As TRegisters
 
-        Regs.ax = &H78ECS
+        Regs.ax = &H78EC
         ' cx = &H80 is taken as "no sensor reading" even when the call itself succeeds.
         If (Int15(Regs) <> 0) Or (Regs.cx = &H80) Then
             TSensor.Text = "T°C Sensor = N/A"
